@@ -221,13 +221,8 @@ Public Class Form1
             .Size = New System.Drawing.Size(345, 121),
             .Location = New System.Drawing.Point(8, 240)
         }
-        Controls.Add(List1)
 
         ' Add controls to the form
-        Me.Controls.Add(Frame1)
-        Me.Controls.Add(Frame2)
-        Me.Controls.Add(Frame3)
-
         Me.Controls.AddRange({List1, Frame1, Frame2, Frame3})
 
 
