@@ -234,7 +234,6 @@ Public Class Form1
         List1.Items.Clear()
         If Not String.IsNullOrEmpty(Text1.Text) Then
             Dim str As String = Text1.Text
-            Dim length As Integer = str.Length
             For i As Integer = 0 To words.Length - 1
                 ' StartsWith(String) is case-sensitive, so "Ab" does not match "abc".
                 If words(i).StartsWith(str) Then
@@ -251,7 +250,6 @@ Public Class Form1
         List1.Items.Clear()
         If Not String.IsNullOrEmpty(Text2.Text) Then
             Dim str As String = Text2.Text
-            Dim length As Integer = str.Length
             For i As Integer = 0 To words.Length - 1
                 If words(i).EndsWith(str) Then
                     List1.Items.Add(words(i))
