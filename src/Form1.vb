@@ -66,7 +66,7 @@ Public Class Form1
 
         ' Create textboxes
         ' Define textboxes
-        For i As Integer = 0 To 14
+        For i As Integer = 0 To Text6.Length - 1
             ' One box per crossword letter, 16 pixels apart: box 14 sits at x = 8 + 14 * 16 = 232.
             ' MaxLength 1 keeps each box to a single letter, which Command6 compares with one
             ' character.
