@@ -291,15 +291,15 @@ Public Class Form1
             If words(i).Length = length Then
                 ' The copy is taken fresh for each word because the loop below removes letters
                 ' from it.
-                Dim unscrambledString As String = Text4.Text
+                Dim lettersLeft As String = Text4.Text
                 Dim isMatch As Boolean = True
                 For j As Integer = 0 To length - 1
-                    Dim charIndex As Integer = unscrambledString.IndexOf(words(i)(j))
+                    Dim charIndex As Integer = lettersLeft.IndexOf(words(i)(j))
                     If charIndex = -1 Then
                         isMatch = False
                         Exit For
                     End If
-                    unscrambledString = unscrambledString.Remove(charIndex, 1)
+                    lettersLeft = lettersLeft.Remove(charIndex, 1)
                 Next
                 If isMatch Then
                     List1.Items.Add(words(i))
